@@ -6,7 +6,7 @@ Public Class frmInputPassword
 
     Private Sub btnOpen_Click(sender As System.Object, e As System.EventArgs) Handles btnOpen.Click
         If txtPassword.Text = "" Then
-            MsgAdvBox(Me, "パスワードが空です.", MsgAdvBoxStyle.ButtonOK Or MsgAdvBoxStyle.Information, "エラー", "")
+            MsgAdvBox(Me, "パスワードが空です.", MsgAdvBoxStyle.OkOnly Or MsgAdvBoxStyle.Information, "エラー", "")
         Else
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()

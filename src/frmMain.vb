@@ -162,10 +162,12 @@ Public Class frmMain
             CurrentOTP = 0
         End If
 
+        Dim SavedOTP As Integer = CurrentOTP
         UpdateCombo()
 
-        ' UpdateCombo has just selected index 0; this restores the saved choice.
-        cmbOTPList.SelectedIndex = CurrentOTP
+        ' UpdateCombo has just selected index 0, which also set CurrentOTP to 0; this restores the
+        ' saved choice.
+        cmbOTPList.SelectedIndex = SavedOTP
         SetOTP()
 
         ShowFlag = True
@@ -385,6 +387,14 @@ Public Class frmMain
     Private Sub frmMain_Closed(sender As System.Object, e As System.EventArgs) Handles MyBase.Closed
 
         KeyboardHooker1.StopHook()
+
+    End Sub
+
+    Private Sub frmMain_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+
+        ' Keeps the window place and the chosen account for the next start. FormClosing also comes
+        ' with Application.Exit, where Mono raises no Closed.
+        SaveSetting(SaveMode.Setting)
 
     End Sub
 

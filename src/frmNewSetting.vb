@@ -7,11 +7,11 @@ Public Class frmNewSetting
             ' An empty password is rejected first, since two empty boxes would pass the match
             ' check below.
             If txtPassword.Text = "" Then
-                MsgAdvBox(Me, "パスワードが空です.", MsgAdvBoxStyle.Error, "エラー", "")
+                MsgAdvBox(Me, "パスワードが空です.", MsgAdvBoxStyle.Critical, "エラー", "")
                 Exit Sub
             End If
             If txtPasswordConfirm.Text <> txtPassword.Text Then
-                MsgAdvBox(Me, "パスワードとパスワード確認が異なります.", MsgAdvBoxStyle.Error, "エラー", "")
+                MsgAdvBox(Me, "パスワードとパスワード確認が異なります.", MsgAdvBoxStyle.Critical, "エラー", "")
                 Exit Sub
             End If
         End If

@@ -145,8 +145,8 @@ Public Class frmOTPEdit
     End Sub
 
     ''' <summary>
-    ''' The shortcut is written straight into gEditOTP here, not through SetOTPData. Only OK and No
-    ''' change it; any other result keeps the old key.
+    ''' The shortcut is written straight into gEditOTP here, not through SetOTPData. Only OK and
+    ''' Ignore (the clear button) change it; any other result keeps the old key.
     ''' </summary>
     Private Sub btnKeySet_Click(sender As System.Object, e As System.EventArgs) Handles btnKeySet.Click
         Dim frmKeyInput As New frmKeySelect
@@ -156,7 +156,7 @@ Public Class frmOTPEdit
                 gEditOTP.ShortcutKey = frmKeyInput.KeyCodeData
                 gEditOTP.ModifierKeys = CType(frmKeyInput.ModifiersData, Keys)
                 txtShotcutKey.Text = BuildKeyName(gEditOTP.ShortcutKey, CType(gEditOTP.ModifierKeys, kbhModifiers))
-            Case DialogResult.No
+            Case DialogResult.Ignore
                 gEditOTP.ShortcutKey = Keys.None
                 gEditOTP.ModifierKeys = Keys.None
                 txtShotcutKey.Text = "(なし)"

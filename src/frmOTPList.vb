@@ -81,7 +81,7 @@ Public Class frmOTPList
             labelText = lsvOTPList.Items(index).SubItems(1).Text
             If MsgAdvBox(Me, labelText & "を削除してもよろしいですか?", vbOKCancel Or vbExclamation Or vbDefaultButton2, "削除確認", "") = vbOK Then
                 Dim inputCode As String = ""
-                MsgAdvBox(Me, labelText & "を削除するにはボックスに" & code & "と入力して下さい.", MsgAdvBoxStyle.InputBox Or vbExclamation, "最終確認", inputCode)
+                MsgAdvBox(Me, labelText & "を削除するにはボックスに" & code & "と入力して下さい.", MsgAdvBoxStyle.StyleInputBox Or vbExclamation, "最終確認", inputCode)
                 ' Only an exact match deletes. Empty or wrong input falls through to the cancel
                 ' message.
                 If inputCode = code Then

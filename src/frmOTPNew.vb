@@ -25,7 +25,7 @@ Public Class frmOTPNew
                 modPelvizaLibMain.FromBase32(SecretText)
                 TargetOTPData.Secret = SecretText
             Catch ex As IgnoreCodeException
-                MsgAdvBox(Me, ex.Message, MsgAdvBoxStyle.StyleOKOnly + MsgAdvBoxStyle.StyleCritical, "エラー")
+                MsgAdvBox(Me, ex.Message, MsgAdvBoxStyle.OkOnly + MsgAdvBoxStyle.Critical, "エラー")
                 Exit Sub
             End Try
 
@@ -42,7 +42,7 @@ Public Class frmOTPNew
                 ' Only IgnoreCodeException is caught here; any other exception propagates.
                 TargetOTPData = modOTP.DeocdeOtpAuth(SecretText)
             Catch ex As IgnoreCodeException
-                MsgAdvBox(Me, ex.Message, MsgAdvBoxStyle.StyleOKOnly + MsgAdvBoxStyle.StyleCritical, "エラー")
+                MsgAdvBox(Me, ex.Message, MsgAdvBoxStyle.OkOnly + MsgAdvBoxStyle.Critical, "エラー")
                 Exit Sub
             End Try
             CreateNewOTP(TargetOTPData)
@@ -56,7 +56,7 @@ Public Class frmOTPNew
             ' cancelled file dialog passes an empty string on to DeocdeOtpAuth.
             TargetOTPData = modOTP.DeocdeOtpAuth(modQR.FindQRCode(QRFindMode.FromFile))
         Catch ex As Exception
-            MsgAdvBox(Me, ex.Message, MsgAdvBoxStyle.StyleOKOnly + MsgAdvBoxStyle.StyleCritical, "エラー")
+            MsgAdvBox(Me, ex.Message, MsgAdvBoxStyle.OkOnly + MsgAdvBoxStyle.Critical, "エラー")
             Exit Sub
         End Try
         CreateNewOTP(TargetOTPData)
@@ -68,7 +68,7 @@ Public Class frmOTPNew
         Try
             TargetOTPData = modOTP.DeocdeOtpAuth(modQR.FindQRCode(QRFindMode.FromScreen))
         Catch ex As Exception
-            MsgAdvBox(Me, ex.Message, MsgAdvBoxStyle.StyleOKOnly + MsgAdvBoxStyle.StyleCritical, "エラー")
+            MsgAdvBox(Me, ex.Message, MsgAdvBoxStyle.OkOnly + MsgAdvBoxStyle.Critical, "エラー")
             Exit Sub
         End Try
         CreateNewOTP(TargetOTPData)

@@ -35,7 +35,7 @@ Module modMain
         Else
             Dim NewSetting As New frmNewSetting
             If NewSetting.ShowDialog <> DialogResult.OK Then
-                MsgAdvBox("プログラムを終了します.", MsgAdvBoxStyle.StyleOKOnly + MsgAdvBoxStyle.StyleExclamation, "終了")
+                MsgAdvBox("プログラムを終了します.", MsgAdvBoxStyle.OkOnly + MsgAdvBoxStyle.Exclamation, "終了")
                 Application.Exit()
             Else
                 If NewSetting.chkUsePassword.Checked Then
@@ -72,28 +72,28 @@ Module modMain
 Retry:
         Try
             If (SaveModeFlag And SaveMode.OTPList) = SaveMode.OTPList Then
-                modPelvizaSerializer.ReadDeserializer(modPelvizaSerializer.SerializerType.ClipDeserializer, gSettingFilePath & gOTPListFileName, gOTPList, gSettingPassword)
+                modPelvizaSerializer.ReadDeserializer(modPelvizaSerializer.SerializerType.Rijndael, gSettingFilePath & gOTPListFileName, gOTPList, gSettingPassword)
             End If
             If (SaveModeFlag And SaveMode.Setting) = SaveMode.Setting Then
-                modPelvizaSerializer.ReadDeserializer(modPelvizaSerializer.SerializerType.XMLDeserializer, gSettingFilePath & gSettingFileName, gSetting)
+                modPelvizaSerializer.ReadDeserializer(modPelvizaSerializer.SerializerType.Soap, gSettingFilePath & gSettingFileName, gSetting)
             End If
         Catch ex As IgnoreFormatException
             ' While no password is set, the prompt appears without a mismatch message.
             If gSettingPassword <> "" Then
-                MsgAdvBox("パスワードが一致しません.", MsgAdvBoxStyle.StyleOKOnly + MsgAdvBoxStyle.StyleCritical, "パスワードが違います")
+                MsgAdvBox("パスワードが一致しません.", MsgAdvBoxStyle.OkOnly + MsgAdvBoxStyle.Critical, "パスワードが違います")
             End If
             Dim InputPassword As New frmInputPassword
             If InputPassword.ShowDialog = DialogResult.OK Then
                 gSettingPassword = InputPassword.txtPassword.Text
             Else
-                MsgAdvBox("プログラムを終了します.", MsgAdvBoxStyle.StyleOKOnly + MsgAdvBoxStyle.StyleExclamation, "終了")
+                MsgAdvBox("プログラムを終了します.", MsgAdvBoxStyle.OkOnly + MsgAdvBoxStyle.Exclamation, "終了")
                 Application.Exit()
                 Exit Sub
             End If
             InputPassword.Dispose()
             GoTo Retry
         Catch ex As Exception
-            MsgAdvBox("設定ファイルの読み込みに失敗しました." & vbCrLf & "プログラムを終了します.", MsgAdvBoxStyle.StyleOKOnly + MsgAdvBoxStyle.StyleCritical, "エラー")
+            MsgAdvBox("設定ファイルの読み込みに失敗しました." & vbCrLf & "プログラムを終了します.", MsgAdvBoxStyle.OkOnly + MsgAdvBoxStyle.Critical, "エラー")
             Application.Exit()
             Exit Sub
         End Try
@@ -104,10 +104,10 @@ Retry:
             ' in one. The folder is created first so the first save into a new folder can succeed.
             IO.Directory.CreateDirectory(gSettingFilePath)
             If (SaveModeFlag And SaveMode.OTPList) = SaveMode.OTPList Then
-                modPelvizaSerializer.SaveSerializer(modPelvizaSerializer.SerializerType.ClipSerializer, gSettingFilePath & gOTPListFileName, gOTPList, gSettingPassword)
+                modPelvizaSerializer.SaveSerializer(modPelvizaSerializer.SerializerType.Rijndael, gSettingFilePath & gOTPListFileName, gOTPList, gSettingPassword)
             End If
             If (SaveModeFlag And SaveMode.Setting) = SaveMode.Setting Then
-                modPelvizaSerializer.SaveSerializer(modPelvizaSerializer.SerializerType.XMLSerializer, gSettingFilePath & gSettingFileName, gSetting)
+                modPelvizaSerializer.SaveSerializer(modPelvizaSerializer.SerializerType.Soap, gSettingFilePath & gSettingFileName, gSetting)
             End If
         Catch ex As Exception
 
