@@ -72,16 +72,17 @@ Public Class StartTests
         End Using
         ForgetSettings()
 
+        Dim checkedAgain As Boolean = False
         Using main As frmMain = ShowMain()
             Assert.True(main.TopMost)
             Answering(AddressOf main.mnuiOption.PerformClick,
                 Sub(f)
                     Dim dialog As frmOption = f
-                    Seen.Add(dialog.chkAlwaysTop.Checked & " " & dialog.chkInfoNotice.Checked)
+                    checkedAgain = dialog.chkAlwaysTop.Checked And dialog.chkInfoNotice.Checked
                     dialog.btnCancel.PerformClick()
                 End Sub)
-            Assert.Equal("True True", Seen.Last)
         End Using
+        Assert.True(checkedAgain)
     End Sub
 
     <Fact>
