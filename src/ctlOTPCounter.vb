@@ -107,7 +107,12 @@ Public Class ctlOTPCounter
         End Select
         _Graphics.FillPie(InsideBrush, InsideX, InsideY, CenterWidth, CenterHeight, 0, 360)
         _Graphics.Dispose()
+        DrawBrush.Dispose()
+        InsideBrush.Dispose()
+        ' The replaced image is released here, since the picture box does not dispose it.
+        Dim OldImage As Image = Me.picCounter.Image
         Me.picCounter.Image = _Image
+        If OldImage IsNot Nothing Then OldImage.Dispose()
         lblCount.Text = CStr(_Value)
     End Sub
 

@@ -278,6 +278,11 @@ Public Class frmMain
                 End If
             Next
 
+            ' The codes shown before are stopped and released, so their timers do not run on.
+            For Each OldOTP As ctlOTPBase In flpMain.Controls.Cast(Of ctlOTPBase).ToArray
+                OldOTP.StopOTP()
+                OldOTP.Dispose()
+            Next
             flpMain.Controls.Clear()
             flpMain.SuspendLayout()
 
@@ -393,8 +398,9 @@ Public Class frmMain
     Private Sub frmMain_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         ' Keeps the window place and the chosen account for the next start. FormClosing also comes
-        ' with Application.Exit, where Mono raises no Closed.
-        SaveSetting(SaveMode.Setting)
+        ' with Application.Exit, where Mono raises no Closed. A start that ended before the window
+        ' was shown has no settings to keep.
+        If ShowFlag Then SaveSetting(SaveMode.Setting)
 
     End Sub
 

@@ -84,6 +84,7 @@ Public Class frmOTPEdit
         fQR.piOTPQR.Image = imgQR
         fQR.ShowDialog(Me)
         fQR.Dispose()
+        imgQR.Dispose()
 
     End Sub
 

@@ -37,6 +37,8 @@ Module modMain
             If NewSetting.ShowDialog <> DialogResult.OK Then
                 MsgAdvBox("プログラムを終了します.", MsgAdvBoxStyle.OkOnly + MsgAdvBoxStyle.Exclamation, "終了")
                 Application.Exit()
+                NewSetting.Dispose()
+                Exit Sub
             Else
                 If NewSetting.chkUsePassword.Checked Then
                     gSettingPassword = NewSetting.txtPassword.Text
@@ -110,7 +112,7 @@ Retry:
                 modPelvizaSerializer.SaveSerializer(modPelvizaSerializer.SerializerType.Soap, gSettingFilePath & gSettingFileName, gSetting)
             End If
         Catch ex As Exception
-
+            MsgAdvBox("設定ファイルの保存に失敗しました." & vbCrLf & ex.Message, MsgAdvBoxStyle.OkOnly + MsgAdvBoxStyle.Critical, "エラー")
         End Try
     End Sub
     ''' <summary>

@@ -269,8 +269,9 @@ Public Module modOTP
                 Case "8"
                     r.Digits = 8
             End Select
-            ' The text is converted to Integer implicitly, so it must be numeric.
-            If nvc("period") <> "" Then r.Period = nvc("period")
+            ' A period that is not a whole number above zero keeps the default 30.
+            Dim Period As Integer
+            If Integer.TryParse(nvc("period"), Period) AndAlso Period > 0 Then r.Period = Period
             If nvc("icon") <> "" Then r.Icon = nvc("icon")
             If r.Secret = "" Then
                 Throw New IgnoreCodeException("シークレットキーがありません.")

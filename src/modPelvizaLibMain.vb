@@ -30,7 +30,7 @@ Module modPelvizaLibMain
             If ChargeStr <> "" Then
                 If ChargeStr.Substring(0, 1) = "/" Then
                     MainKey = ChargeStr.Substring(1).ToUpper
-                    Result.Add(MainKey, "")
+                    If Not Result.ContainsKey(MainKey) Then Result.Add(MainKey, "")
                 Else
                     Result(MainKey) &= IIf(Result(MainKey) = "", "", vbTab) & ChargeStr
                     MainKey = "NULL"
@@ -48,7 +48,7 @@ Module modPelvizaLibMain
 
         TargetTime = TargetTime.ToUniversalTime
         diff = TargetTime.Subtract(UnixEpoch)
-        Return CType(diff.TotalSeconds, Long)
+        Return CType(Math.Floor(diff.TotalSeconds), Long)
     End Function
     Public Function FromUnixTime(TargetTime As Long) As DateTime
         Return UnixEpoch.AddSeconds(TargetTime)

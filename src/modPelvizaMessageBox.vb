@@ -107,6 +107,7 @@ Module modPelvizaMessageBox
             image.DrawIcon(icon, 0, 0)
             image.Dispose()
             ImgBox.Image = bmp
+            AddHandler MessageBoxDialog.Disposed, Sub() bmp.Dispose()
             ctrlLeft = ImgBox.Left + ImgBox.Width + 12
         End If
         icon = Nothing

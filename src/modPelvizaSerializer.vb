@@ -52,7 +52,7 @@ Module modPelvizaSerializer
     'シリアライズデータの保存
     Public Sub SaveSerializer(Mode As SerializerType, FileName As String, ByRef TargetVar As Object, Optional Password As String = "")
         Dim pathNameStr As String = Path.GetDirectoryName(FileName)
-        If Directory.Exists(pathNameStr) = False Then Directory.CreateDirectory(pathNameStr)
+        If pathNameStr <> "" AndAlso Directory.Exists(pathNameStr) = False Then Directory.CreateDirectory(pathNameStr)
 
         Select Case Mode
             Case SerializerType.XML : SaveXMLSerializer(FileName, TargetVar)
@@ -87,11 +87,13 @@ Module modPelvizaSerializer
         Dim Encryptor As ICryptoTransform = rijndael.CreateEncryptor()
 
         Dim cStream As New CryptoStream(innerFs, Encryptor, CryptoStreamMode.Write)
-        Formatter.Serialize(cStream, TargetVar)
-        cStream.Close()
-        Encryptor.Dispose()
-
-        innerFs.Close()
+        Try
+            Formatter.Serialize(cStream, TargetVar)
+        Finally
+            cStream.Close()
+            Encryptor.Dispose()
+            innerFs.Close()
+        End Try
 
     End Sub
 
@@ -124,9 +126,11 @@ Module modPelvizaSerializer
         Dim Formatter As New SoapFormatter
         Dim innerFs As New FileStream(FileName, FileMode.Create)
 
-        Formatter.Serialize(innerFs, TargetVar)
-
-        innerFs.Close()
+        Try
+            Formatter.Serialize(innerFs, TargetVar)
+        Finally
+            innerFs.Close()
+        End Try
     End Sub
 
     'シリアライズデータの読込(SOAP)
@@ -147,9 +151,11 @@ Module modPelvizaSerializer
         Dim Formatter As New BinaryFormatter
         Dim innerFs As New FileStream(FileName, FileMode.Create)
 
-        Formatter.Serialize(innerFs, TargetVar)
-
-        innerFs.Close()
+        Try
+            Formatter.Serialize(innerFs, TargetVar)
+        Finally
+            innerFs.Close()
+        End Try
     End Sub
 
     'シリアライズデータの読込

@@ -12,6 +12,8 @@ Module modQR
         QR.Options.Height = TargetImage.Height
         QR.Options.Width = TargetImage.Width
         QR.Options.Hints(ZXing.EncodeHintType.ERROR_CORRECTION) = ZXing.QrCode.Internal.ErrorCorrectionLevel.L
+        ' Only the size of the given bitmap is used; it is released and replaced by the code.
+        TargetImage.Dispose()
         TargetImage = QR.Write(TargetString)
     End Sub
     ''' <summary>QRコードを検索します.</summary>
@@ -44,9 +46,10 @@ Module modQR
         ofd.Filter = "画像ファイル(*.jpg;*.jpeg;*.png;*.gif;*bmp)|*.jpg;*.jpeg;*.png;*.gif;*bmp|全てのファイル(*.*)|*.*"
         ofd.RestoreDirectory = True
         If ofd.ShowDialog(Form.ActiveForm) = DialogResult.OK Then
-            Dim TestBitmap As Bitmap = System.Drawing.Image.FromFile(ofd.FileName)
-            Dim QrCodeData As String = FindQRProc(TestBitmap, True)
-            Return QrCodeData
+            Using TestBitmap As Bitmap = System.Drawing.Image.FromFile(ofd.FileName)
+                Dim QrCodeData As String = FindQRProc(TestBitmap, True)
+                Return QrCodeData
+            End Using
         Else
             Return ""
         End If
@@ -62,6 +65,7 @@ Module modQR
         ScreenGrp.Dispose()
 
         Dim QrCodeData As String = FindQRProc(ScreenBMP, False)
+        ScreenBMP.Dispose()
         Return QrCodeData
 
     End Function

@@ -30,10 +30,13 @@ Public Class MainWindowTests
             code.SetOTP(shown)
             code.DrawOTP()
             Assert.Equal(Color.Red, code.otpcCounter.PieColor)
+            ' Each redraw releases the ring image it replaces.
+            Dim replaced As Image = code.otpcCounter.picCounter.Image
             shown.TimeOffset += 10
             code.SetOTP(shown)
             code.DrawOTP()
             Assert.Equal(Color.Gray, code.otpcCounter.PieColor)
+            Assert.Throws(Of ArgumentException)(Function() replaced.Width)
 
             shown.Secret = "JBSWY3DP1"
             code.SetOTP(shown)

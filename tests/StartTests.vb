@@ -30,6 +30,30 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub FirstStartEndsOnCancelWithoutSaving()
+        Using main As New frmMain
+            Answering(Sub() Application.Run(main), Sub(f) DirectCast(f, frmNewSetting).btnCancel.PerformClick(), AddressOf PressOK)
+        End Using
+        Assert.Contains("プログラムを終了します.", Seen(1))
+        Assert.False(IO.File.Exists(GetExecutePath() & gSettingFileName))
+    End Sub
+
+    <Fact>
+    Public Sub SavingTakesAPlainFileNameAndSaysWhenItFails()
+        Dim plain As String = Guid.NewGuid.ToString & ".xml"
+        Try
+            SaveSerializer(SerializerType.Soap, plain, gSetting)
+            Assert.True(IO.File.Exists(plain))
+        Finally
+            IO.File.Delete(plain)
+        End Try
+
+        gSettingFilePath = IO.Path.GetTempFileName() & "\"
+        Answering(Sub() SaveSetting(), AddressOf PressOK)
+        Assert.Contains("設定ファイルの保存に失敗しました.", Seen(0))
+    End Sub
+
+    <Fact>
     Public Sub LaterStartAsksForThePasswordUntilItIsRightAndKeepsTheSettings()
         gSetting("AlwaysTop") = 1
         gSetting("Window_frmMain_WindowState") = FormWindowState.Maximized
