@@ -20,7 +20,7 @@ Public Class frmKeySelect
         Me.Close()
     End Sub
 
-    Public InputedFlag As Boolean = False
+    Public InputtedFlag As Boolean = False
 
     Public KeyCodeData As System.Windows.Forms.Keys
 
@@ -42,7 +42,7 @@ Public Class frmKeySelect
                 ' Flags are ORed, so Ctrl+Shift+F5 gives Shift Or Control with KeyCodeData F5.
                 ModifiersData = IIf(e.Shift, kbhModifiers.Shift, 0) Or IIf(e.Control, kbhModifiers.Control, 0) Or IIf(e.Alt, kbhModifiers.Alt, 0)
                 lblNowKey.Text = BuildKeyName(KeyCodeData, CType(ModifiersData, kbhModifiers))
-                InputedFlag = True
+                InputtedFlag = True
 
         End Select
 
@@ -58,7 +58,7 @@ Public Class frmKeySelect
     Private Sub btnAccept_Click(sender As System.Object, e As System.EventArgs) Handles btnAccept.Click
 
         ' The dialog stays open until a non-modifier key has been pressed.
-        If InputedFlag = False Then
+        If InputtedFlag = False Then
             MsgAdvBox(Me, "キーが入力されていません.", vbExclamation, "エラー", "")
             Exit Sub
         End If

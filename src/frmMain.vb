@@ -42,7 +42,7 @@ Public Class frmMain
     ''' </summary>
     ''' <param name="sender">イベント発生元オブジェクト</param>
     ''' <param name="e">イベントパラメータ</param>
-    Private Sub KeybordHooker1_KeyDown(ByVal sender As Object, ByVal e As KeyBoardHookerEventArgs) Handles KeyboardHooker1.KeyDown
+    Private Sub KeyboardHooker1_KeyDown(ByVal sender As Object, ByVal e As KeyBoardHookerEventArgs) Handles KeyboardHooker1.KeyDown
 
         ' Must be built the same way as the stored OTP.ModifierKeys, because the two are compared
         ' as plain integers.

@@ -27,7 +27,7 @@ Partial Class frmOTPEdit
         Me.txtAccount = New System.Windows.Forms.TextBox()
         Me.cmbDigits = New System.Windows.Forms.ComboBox()
         Me.cmbPeriod = New System.Windows.Forms.ComboBox()
-        Me.cmbArgorithm = New System.Windows.Forms.ComboBox()
+        Me.cmbAlgorithm = New System.Windows.Forms.ComboBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
@@ -47,7 +47,7 @@ Partial Class frmOTPEdit
         Me.btnErase = New System.Windows.Forms.Button()
         Me.Label9 = New System.Windows.Forms.Label()
         Me.Label10 = New System.Windows.Forms.Label()
-        Me.txtShotcutKey = New System.Windows.Forms.TextBox()
+        Me.txtShortcutKey = New System.Windows.Forms.TextBox()
         Me.Label11 = New System.Windows.Forms.Label()
         Me.btnKeySet = New System.Windows.Forms.Button()
         Me.chkViewList = New System.Windows.Forms.CheckBox()
@@ -97,15 +97,15 @@ Partial Class frmOTPEdit
         Me.cmbPeriod.Size = New System.Drawing.Size(121, 20)
         Me.cmbPeriod.TabIndex = 9
         '
-        'cmbArgorithm
+        'cmbAlgorithm
         '
-        Me.cmbArgorithm.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cmbArgorithm.FormattingEnabled = True
-        Me.cmbArgorithm.Items.AddRange(New Object() {"SHA1", "SHA256", "SHA512"})
-        Me.cmbArgorithm.Location = New System.Drawing.Point(99, 164)
-        Me.cmbArgorithm.Name = "cmbArgorithm"
-        Me.cmbArgorithm.Size = New System.Drawing.Size(121, 20)
-        Me.cmbArgorithm.TabIndex = 13
+        Me.cmbAlgorithm.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbAlgorithm.FormattingEnabled = True
+        Me.cmbAlgorithm.Items.AddRange(New Object() {"SHA1", "SHA256", "SHA512"})
+        Me.cmbAlgorithm.Location = New System.Drawing.Point(99, 164)
+        Me.cmbAlgorithm.Name = "cmbAlgorithm"
+        Me.cmbAlgorithm.Size = New System.Drawing.Size(121, 20)
+        Me.cmbAlgorithm.TabIndex = 13
         '
         'Label1
         '
@@ -276,13 +276,13 @@ Partial Class frmOTPEdit
         Me.Label10.TabIndex = 21
         Me.Label10.Text = "第三者に漏らさぬよう、取り扱いは十分にご注意下さい."
         '
-        'txtShotcutKey
+        'txtShortcutKey
         '
-        Me.txtShotcutKey.Location = New System.Drawing.Point(99, 215)
-        Me.txtShotcutKey.Name = "txtShotcutKey"
-        Me.txtShotcutKey.ReadOnly = True
-        Me.txtShotcutKey.Size = New System.Drawing.Size(258, 19)
-        Me.txtShotcutKey.TabIndex = 17
+        Me.txtShortcutKey.Location = New System.Drawing.Point(99, 215)
+        Me.txtShortcutKey.Name = "txtShortcutKey"
+        Me.txtShortcutKey.ReadOnly = True
+        Me.txtShortcutKey.Size = New System.Drawing.Size(258, 19)
+        Me.txtShortcutKey.TabIndex = 17
         '
         'Label11
         '
@@ -322,7 +322,7 @@ Partial Class frmOTPEdit
         Me.Controls.Add(Me.chkViewList)
         Me.Controls.Add(Me.btnKeySet)
         Me.Controls.Add(Me.Label11)
-        Me.Controls.Add(Me.txtShotcutKey)
+        Me.Controls.Add(Me.txtShortcutKey)
         Me.Controls.Add(Me.Label10)
         Me.Controls.Add(Me.Label9)
         Me.Controls.Add(Me.btnErase)
@@ -342,7 +342,7 @@ Partial Class frmOTPEdit
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Label1)
-        Me.Controls.Add(Me.cmbArgorithm)
+        Me.Controls.Add(Me.cmbAlgorithm)
         Me.Controls.Add(Me.cmbDigits)
         Me.Controls.Add(Me.cmbPeriod)
         Me.Controls.Add(Me.txtAccount)
@@ -364,7 +364,7 @@ Partial Class frmOTPEdit
     Friend WithEvents txtAccount As System.Windows.Forms.TextBox
     Friend WithEvents cmbDigits As System.Windows.Forms.ComboBox
     Friend WithEvents cmbPeriod As System.Windows.Forms.ComboBox
-    Friend WithEvents cmbArgorithm As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbAlgorithm As System.Windows.Forms.ComboBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
@@ -384,7 +384,7 @@ Partial Class frmOTPEdit
     Friend WithEvents btnErase As System.Windows.Forms.Button
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents Label10 As System.Windows.Forms.Label
-    Friend WithEvents txtShotcutKey As System.Windows.Forms.TextBox
+    Friend WithEvents txtShortcutKey As System.Windows.Forms.TextBox
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents btnKeySet As System.Windows.Forms.Button
     Friend WithEvents chkViewList As System.Windows.Forms.CheckBox

@@ -42,19 +42,19 @@ Public Class frmOTPEdit
         ' 暗号方式
         Select Case gEditOTP.Algorithm
             Case totpAlgorithm.SHA256
-                cmbArgorithm.SelectedIndex = 1
+                cmbAlgorithm.SelectedIndex = 1
             Case totpAlgorithm.SHA512
-                cmbArgorithm.SelectedIndex = 2
+                cmbAlgorithm.SelectedIndex = 2
             Case Else
-                cmbArgorithm.SelectedIndex = 0
+                cmbAlgorithm.SelectedIndex = 0
         End Select
         ' 時間オフセット
         nudTimeOffset.Value = gEditOTP.TimeOffset
         ' ショートカットキー
         If gEditOTP.ShortcutKey > 0 Then
-            txtShotcutKey.Text = BuildKeyName(gEditOTP.ShortcutKey, CType(gEditOTP.ModifierKeys, kbhModifiers))
+            txtShortcutKey.Text = BuildKeyName(gEditOTP.ShortcutKey, CType(gEditOTP.ModifierKeys, kbhModifiers))
         Else
-            txtShotcutKey.Text = "(なし)"
+            txtShortcutKey.Text = "(なし)"
         End If
         chkViewList.Checked = gEditOTP.ViewList
     End Sub
@@ -130,7 +130,7 @@ Public Class frmOTPEdit
                 gEditOTP.Digits = 6
         End Select
         ' 暗号方式
-        Select Case cmbArgorithm.SelectedIndex
+        Select Case cmbAlgorithm.SelectedIndex
             Case 1
                 gEditOTP.Algorithm = totpAlgorithm.SHA256
             Case 2
@@ -156,11 +156,11 @@ Public Class frmOTPEdit
             Case DialogResult.OK
                 gEditOTP.ShortcutKey = frmKeyInput.KeyCodeData
                 gEditOTP.ModifierKeys = CType(frmKeyInput.ModifiersData, Keys)
-                txtShotcutKey.Text = BuildKeyName(gEditOTP.ShortcutKey, CType(gEditOTP.ModifierKeys, kbhModifiers))
+                txtShortcutKey.Text = BuildKeyName(gEditOTP.ShortcutKey, CType(gEditOTP.ModifierKeys, kbhModifiers))
             Case DialogResult.Ignore
                 gEditOTP.ShortcutKey = Keys.None
                 gEditOTP.ModifierKeys = Keys.None
-                txtShotcutKey.Text = "(なし)"
+                txtShortcutKey.Text = "(なし)"
         End Select
         frmKeyInput.Dispose()
     End Sub

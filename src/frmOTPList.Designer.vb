@@ -26,7 +26,7 @@ Partial Class frmOTPList
         Me.lsvOTPList = New System.Windows.Forms.ListView()
         Me.ID = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.Label = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
-        Me.Issure = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.Issuer = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.btnUp = New System.Windows.Forms.Button()
         Me.btnDown = New System.Windows.Forms.Button()
         Me.btnEdit = New System.Windows.Forms.Button()
@@ -40,7 +40,7 @@ Partial Class frmOTPList
         Me.lsvOTPList.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.lsvOTPList.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ID, Me.Label, Me.Issure})
+        Me.lsvOTPList.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ID, Me.Label, Me.Issuer})
         Me.lsvOTPList.FullRowSelect = True
         Me.lsvOTPList.GridLines = True
         Me.lsvOTPList.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.[Nonclickable]
@@ -62,10 +62,10 @@ Partial Class frmOTPList
         Me.Label.Text = "ラベル"
         Me.Label.Width = 210
         '
-        'Issure
+        'Issuer
         '
-        Me.Issure.Text = "発行元"
-        Me.Issure.Width = 120
+        Me.Issuer.Text = "発行元"
+        Me.Issuer.Width = 120
         '
         'btnUp
         '
@@ -158,5 +158,5 @@ Partial Class frmOTPList
     Friend WithEvents btnClose As System.Windows.Forms.Button
     Friend WithEvents ID As System.Windows.Forms.ColumnHeader
     Friend WithEvents Label As System.Windows.Forms.ColumnHeader
-    Friend WithEvents Issure As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Issuer As System.Windows.Forms.ColumnHeader
 End Class

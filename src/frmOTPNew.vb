@@ -40,7 +40,7 @@ Public Class frmOTPNew
             Dim TargetOTPData As New modOTP.otpParam("")
             Try
                 ' Only IgnoreCodeException is caught here; any other exception propagates.
-                TargetOTPData = modOTP.DeocdeOtpAuth(SecretText)
+                TargetOTPData = modOTP.DecodeOtpAuth(SecretText)
             Catch ex As IgnoreCodeException
                 MsgAdvBox(Me, ex.Message, MsgAdvBoxStyle.OkOnly + MsgAdvBoxStyle.Critical, "エラー")
                 Exit Sub
@@ -53,8 +53,8 @@ Public Class frmOTPNew
         Dim TargetOTPData As New modOTP.otpParam("")
         Try
             ' All exceptions are caught, including the ArgumentException for no QR code. A
-            ' cancelled file dialog passes an empty string on to DeocdeOtpAuth.
-            TargetOTPData = modOTP.DeocdeOtpAuth(modQR.FindQRCode(QRFindMode.FromFile))
+            ' cancelled file dialog passes an empty string on to DecodeOtpAuth.
+            TargetOTPData = modOTP.DecodeOtpAuth(modQR.FindQRCode(QRFindMode.FromFile))
         Catch ex As Exception
             MsgAdvBox(Me, ex.Message, MsgAdvBoxStyle.OkOnly + MsgAdvBoxStyle.Critical, "エラー")
             Exit Sub
@@ -66,7 +66,7 @@ Public Class frmOTPNew
     Private Sub btnFromScreen_Click(sender As System.Object, e As System.EventArgs) Handles btnFromScreen.Click
         Dim TargetOTPData As New modOTP.otpParam("")
         Try
-            TargetOTPData = modOTP.DeocdeOtpAuth(modQR.FindQRCode(QRFindMode.FromScreen))
+            TargetOTPData = modOTP.DecodeOtpAuth(modQR.FindQRCode(QRFindMode.FromScreen))
         Catch ex As Exception
             MsgAdvBox(Me, ex.Message, MsgAdvBoxStyle.OkOnly + MsgAdvBoxStyle.Critical, "エラー")
             Exit Sub

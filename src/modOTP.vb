@@ -238,7 +238,7 @@ Public Module modOTP
     ''' </summary>
     ''' <param name="UriString"></param>
     ''' <returns></returns>
-    Public Function DeocdeOtpAuth(UriString As String) As otpParam
+    Public Function DecodeOtpAuth(UriString As String) As otpParam
         Dim g As Uri
         Try
             g = New Uri(UriString)

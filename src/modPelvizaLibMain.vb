@@ -13,8 +13,8 @@ Module modPelvizaLibMain
 
     ' -- 共通列挙型宣言 --
     Public Enum glCharType
-        AlfabetLowerCase = 1    'a-z
-        AlfabetUpperCase = 2    'A-Z
+        AlphabetLowerCase = 1   'a-z
+        AlphabetUpperCase = 2   'A-Z
         Number = 4              '0-9
         Symbol = 8              '!@#$%^&*()_-+=[{]};:<>|./?
         ExceptLikeChars = 1024  'ln1hbdqopLNIHBDQOP[{]}()<>|
@@ -58,8 +58,8 @@ Module modPelvizaLibMain
     Public Function FromBase32(Base32Str As String) As Byte()
         Dim BinSource As String = ""
         For pos As Integer = 0 To Base32Str.Length - 1
-            Dim Alfabet As String = Base32Str.Substring(pos, 1)
-            Dim Code As Integer = Base32List.IndexOf(Alfabet.ToLower)
+            Dim Letter As String = Base32Str.Substring(pos, 1)
+            Dim Code As Integer = Base32List.IndexOf(Letter.ToLower)
             If Code < 0 Then
                 Throw New IgnoreCodeException("キーにBASE32で取り扱えない文字があります.")
             End If
@@ -89,10 +89,10 @@ Module modPelvizaLibMain
     End Function
 
     'ランダム文字列の作成
-    Public Function GetRandomString(Optional Length As Integer = 8, Optional CharType As glCharType = glCharType.AlfabetLowerCase Or glCharType.AlfabetUpperCase Or glCharType.Number Or glCharType.ExceptLikeChars) As String
+    Public Function GetRandomString(Optional Length As Integer = 8, Optional CharType As glCharType = glCharType.AlphabetLowerCase Or glCharType.AlphabetUpperCase Or glCharType.Number Or glCharType.ExceptLikeChars) As String
         Dim CandidateSource As String = ""
-        If (CharType And glCharType.AlfabetLowerCase) = glCharType.AlfabetLowerCase Then CandidateSource &= "abcdefghijklmnopqrstuvwxyz"
-        If (CharType And glCharType.AlfabetUpperCase) = glCharType.AlfabetUpperCase Then CandidateSource &= "ABCDEFGHIJKLMNOPQRSTUVWXYZ"
+        If (CharType And glCharType.AlphabetLowerCase) = glCharType.AlphabetLowerCase Then CandidateSource &= "abcdefghijklmnopqrstuvwxyz"
+        If (CharType And glCharType.AlphabetUpperCase) = glCharType.AlphabetUpperCase Then CandidateSource &= "ABCDEFGHIJKLMNOPQRSTUVWXYZ"
         If (CharType And glCharType.Number) = glCharType.Number Then CandidateSource &= "0123456789"
         If (CharType And glCharType.Symbol) = glCharType.Symbol Then CandidateSource &= "!@#$%^&*()_-+=[{]};:<>|./?"
 

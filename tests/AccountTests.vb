@@ -56,13 +56,13 @@ Public Class AccountTests
 
     <Fact>
     Public Sub NewAccountFromAUriReadsItsParametersAndWritesThemBack()
-        Dim read As otpParam = DeocdeOtpAuth(Uri)
+        Dim read As otpParam = DecodeOtpAuth(Uri)
         Assert.Equal("ACME Co", read.Issuer)
         Assert.Equal("john@example.com", read.Account)
         Assert.Equal(totpAlgorithm.SHA256, read.Algorithm)
         Assert.Equal(8, read.Digits)
         Assert.Equal(60, read.Period)
-        Dim back As otpParam = DeocdeOtpAuth(CreateOtpURI(read))
+        Dim back As otpParam = DecodeOtpAuth(CreateOtpURI(read))
         back.ID = read.ID
         Assert.Equal(read, back)
     End Sub
@@ -73,7 +73,7 @@ Public Class AccountTests
     <InlineData("otpauth://totp/A?issuer=A", "シークレットキーがありません.")>
     <InlineData("JBSWY3DP", "URIを展開できませんでした.")>
     Public Sub NewAccountFromAUriRefusesWhatItCannotUse(text As String, message As String)
-        Assert.Equal(message, Assert.Throws(Of IgnoreCodeException)(Function() DeocdeOtpAuth(text)).Message)
+        Assert.Equal(message, Assert.Throws(Of IgnoreCodeException)(Function() DecodeOtpAuth(text)).Message)
     End Sub
 
     <Fact>
@@ -103,7 +103,7 @@ Public Class AccountTests
                     labels.Add(edit.txtLabel.Text)
                     edit.cmbPeriod.SelectedIndex = 1
                     edit.cmbDigits.SelectedIndex = 1
-                    edit.cmbArgorithm.SelectedIndex = 2
+                    edit.cmbAlgorithm.SelectedIndex = 2
                     edit.nudTimeOffset.Value = -5
                     edit.chkViewList.Checked = False
                     edit.btnViewSecret.PerformClick()

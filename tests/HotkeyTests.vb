@@ -31,11 +31,11 @@ Public Class HotkeyTests
         Using edit As New frmOTPEdit With {.gEditOTP = withKey}
             Answering(AddressOf edit.ShowDialog,
                 Sub(f)
-                    shown.Add(edit.txtShotcutKey.Text)
+                    shown.Add(edit.txtShortcutKey.Text)
                     edit.btnKeySet.PerformClick()
-                    shown.Add(edit.txtShotcutKey.Text)
+                    shown.Add(edit.txtShortcutKey.Text)
                     edit.btnKeySet.PerformClick()
-                    shown.Add(edit.txtShotcutKey.Text)
+                    shown.Add(edit.txtShortcutKey.Text)
                     edit.btnSave.PerformClick()
                 End Sub,
                 Sub(f)
