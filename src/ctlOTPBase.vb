@@ -69,9 +69,9 @@ Public Class ctlOTPBase
                 Dim WorkOTPResult As otpResult
                 WorkOTPResult = GetOTPCode(DispOTPData, Now)
                 lblOTP.Text = WorkOTPResult.OTP
-                otpcCounter.Value = WorkOTPResult.LastTime
+                otpcCounter.Value = WorkOTPResult.RemainingSeconds
                 ' Five seconds or fewer left turns the counter red.
-                If WorkOTPResult.LastTime <= 5 Then
+                If WorkOTPResult.RemainingSeconds <= 5 Then
                     otpcCounter.ForeColor = Color.Red
                     otpcCounter.PieColor = Color.Red
                 Else

@@ -301,13 +301,13 @@ Public Class frmMain
             Else
                 cmsiCopyCode.Enabled = True
 
-                Dim ctlOTPBase As New ctlOTPBase()
+                Dim ctlOTP As New ctlOTPBase()
                 ' cmsiCopyCode_Click finds the single code by this name, so the name must stay the
                 ' same in both places.
-                ctlOTPBase.Name = "MainOTP"
-                ctlOTPBase.SetOTP(gOTPList(CurrentOTP - 1))
-                ctlOTPBase.StartOTP()
-                flpMain.Controls.Add(ctlOTPBase)
+                ctlOTP.Name = "MainOTP"
+                ctlOTP.SetOTP(gOTPList(CurrentOTP - 1))
+                ctlOTP.StartOTP()
+                flpMain.Controls.Add(ctlOTP)
             End If
 
             flpMain.ResumeLayout()

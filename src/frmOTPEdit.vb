@@ -150,18 +150,18 @@ Public Class frmOTPEdit
     ''' Ignore (the clear button) change it; any other result keeps the old key.
     ''' </summary>
     Private Sub btnKeySet_Click(sender As System.Object, e As System.EventArgs) Handles btnKeySet.Click
-        Dim frmKeyInput As New frmKeySelect
+        Dim KeySelect As New frmKeySelect
 
-        Select Case frmKeyInput.ShowDialog(Me)
+        Select Case KeySelect.ShowDialog(Me)
             Case DialogResult.OK
-                gEditOTP.ShortcutKey = frmKeyInput.KeyCodeData
-                gEditOTP.ModifierKeys = CType(frmKeyInput.ModifiersData, Keys)
+                gEditOTP.ShortcutKey = KeySelect.KeyCodeData
+                gEditOTP.ModifierKeys = CType(KeySelect.ModifiersData, Keys)
                 txtShortcutKey.Text = BuildKeyName(gEditOTP.ShortcutKey, CType(gEditOTP.ModifierKeys, kbhModifiers))
             Case DialogResult.Ignore
                 gEditOTP.ShortcutKey = Keys.None
                 gEditOTP.ModifierKeys = Keys.None
                 txtShortcutKey.Text = "(なし)"
         End Select
-        frmKeyInput.Dispose()
+        KeySelect.Dispose()
     End Sub
 End Class

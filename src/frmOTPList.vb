@@ -10,10 +10,10 @@ Public Class frmOTPList
     Private Sub ListUpdate()
         lsvOTPList.Items.Clear()
         ' Rows are added in gOTPList order, which the other handlers rely on.
-        For Each b In gOTPList
-            Dim lst = lsvOTPList.Items.Add(b.ID)
-            lst.SubItems.Add(b.Label)
-            lst.SubItems.Add(b.Issuer)
+        For Each OTP In gOTPList
+            Dim lst = lsvOTPList.Items.Add(OTP.ID)
+            lst.SubItems.Add(OTP.Label)
+            lst.SubItems.Add(OTP.Issuer)
         Next
     End Sub
 
@@ -28,17 +28,17 @@ Public Class frmOTPList
 
                 ' Row indexes in lsvOTPList match positions in gOTPList, so every move is done in
                 ' both lists to keep them in step.
-                Dim p = gOTPList(index)
+                Dim OTP = gOTPList(index)
 
-                gOTPList.Remove(p)
-                gOTPList.Insert(index - 1, p)
+                gOTPList.Remove(OTP)
+                gOTPList.Insert(index - 1, OTP)
 
                 ' A ListViewItem can belong to only one list, so it is removed before it is
                 ' inserted at the new position.
-                Dim i = lsvOTPList.Items(index)
+                Dim Item = lsvOTPList.Items(index)
 
                 lsvOTPList.Items(index).Remove()
-                lsvOTPList.Items.Insert(index - 1, i)
+                lsvOTPList.Items.Insert(index - 1, Item)
                 lsvOTPList.Items(index - 1).Selected = True
 
                 SaveSetting(SaveMode.OTPList)
@@ -51,15 +51,15 @@ Public Class frmOTPList
             Dim index = lsvOTPList.SelectedItems(0).Index
             If index < lsvOTPList.Items.Count - 1 Then
 
-                Dim p = gOTPList(index)
+                Dim OTP = gOTPList(index)
 
-                gOTPList.Remove(p)
-                gOTPList.Insert(index + 1, p)
+                gOTPList.Remove(OTP)
+                gOTPList.Insert(index + 1, OTP)
 
-                Dim i = lsvOTPList.Items(index)
+                Dim Item = lsvOTPList.Items(index)
 
                 lsvOTPList.Items(index).Remove()
-                lsvOTPList.Items.Insert(index + 1, i)
+                lsvOTPList.Items.Insert(index + 1, Item)
                 lsvOTPList.Items(index + 1).Selected = True
 
                 SaveSetting(SaveMode.OTPList)

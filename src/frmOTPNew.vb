@@ -14,7 +14,7 @@ Public Class frmOTPNew
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
-    Private Sub btnTextInput_Click(sender As System.Object, e As System.EventArgs) Handles btnInputSecret.Click
+    Private Sub btnInputSecret_Click(sender As System.Object, e As System.EventArgs) Handles btnInputSecret.Click
         Dim SecretText As String = ""
         MsgAdvBox(Me, "シークレットキーを入力して下さい.", MsgAdvBoxStyle.StyleInputBox, "シークレットキー入力", SecretText)
         If SecretText <> "" Then
@@ -34,13 +34,13 @@ Public Class frmOTPNew
     End Sub
 
     Private Sub btnInputURI_Click(sender As System.Object, e As System.EventArgs) Handles btnInputURI.Click
-        Dim SecretText As String = ""
-        MsgAdvBox(Me, "設定用URIを入力して下さい.", MsgAdvBoxStyle.StyleInputBox, "設定用URI入力", SecretText)
-        If SecretText <> "" Then
+        Dim URIText As String = ""
+        MsgAdvBox(Me, "設定用URIを入力して下さい.", MsgAdvBoxStyle.StyleInputBox, "設定用URI入力", URIText)
+        If URIText <> "" Then
             Dim TargetOTPData As New modOTP.otpParam("")
             Try
                 ' Only IgnoreCodeException is caught here; any other exception propagates.
-                TargetOTPData = modOTP.DecodeOtpAuth(SecretText)
+                TargetOTPData = modOTP.DecodeOtpAuth(URIText)
             Catch ex As IgnoreCodeException
                 MsgAdvBox(Me, ex.Message, MsgAdvBoxStyle.OkOnly + MsgAdvBoxStyle.Critical, "エラー")
                 Exit Sub

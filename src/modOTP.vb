@@ -152,7 +152,7 @@ Public Module modOTP
         ''' <summary>対象日時(基本は現在)</summary>
         Dim TargetTime As Date
         ''' <summary>残秒数</summary>
-        Dim LastTime As Integer
+        Dim RemainingSeconds As Integer
     End Structure
 
     ''' <summary>
@@ -172,15 +172,15 @@ Public Module modOTP
     ''' <param name="TargetUnixTime">対象Unix時刻(省略時は現在日時)</param>
     ''' <remarks>TotpAuthenticator for iPhone 2.93 初期状態で鍵:0 で検証</remarks>
     Public Function GetOTPCode(TargetOTP As otpParam, Optional TargetUnixTime As Long = 0) As otpResult
-        Dim c As otpResult = Nothing
+        Dim Result As otpResult = Nothing
         ' A value of 0 means the current time, so Unix time 0 itself cannot be requested.
         If TargetUnixTime = 0 Then TargetUnixTime = ToUnixTime(Now)
-        c.TargetTime = FromUnixTime(TargetUnixTime)
+        Result.TargetTime = FromUnixTime(TargetUnixTime)
         ' This is the time-step counter. Period must be non-zero. Example: Unix time 59 with
         ' Period 30 and no offset gives step 1.
         Dim hmac_count As Long = CLng(Int((TargetUnixTime - TargetOTP.TimeOffset) / TargetOTP.Period))
         ' With the same numbers, 30 - (59 Mod 30) leaves 1 second of validity.
-        c.LastTime = TargetOTP.Period - ((TargetUnixTime - TargetOTP.TimeOffset) Mod TargetOTP.Period)
+        Result.RemainingSeconds = TargetOTP.Period - ((TargetUnixTime - TargetOTP.TimeOffset) Mod TargetOTP.Period)
 
         ' The counter must be 8 big-endian bytes, so it is padded to 16 hex digits.
         Dim hmac_t As String = Convert.ToString(hmac_count, 16)
@@ -221,16 +221,16 @@ Public Module modOTP
         Dim offset As Integer = hash(hash.Length - 1) And &HF
         ' Masking the top byte with &H7F keeps the 31-bit value non-negative. Digits must be from
         ' 0 to 8 to index DigitsPower.
-        c.OTP = (((((hash(offset) And &H7F) << 24) Or
+        Result.OTP = (((((hash(offset) And &H7F) << 24) Or
                     ((hash(offset + 1) And &HFF) << 16) Or
                     ((hash(offset + 2) And &HFF) << 8) Or
                     (hash(offset + 3) And &HFF)) Mod DigitsPower(TargetOTP.Digits))).ToString
         ' The modulo drops leading zeros, so 12345 with 6 digits becomes "012345".
-        While c.OTP.Length < TargetOTP.Digits
-            c.OTP = "0" & c.OTP
+        While Result.OTP.Length < TargetOTP.Digits
+            Result.OTP = "0" & Result.OTP
         End While
 
-        Return c
+        Return Result
     End Function
 
     ''' <summary>
@@ -239,17 +239,17 @@ Public Module modOTP
     ''' <param name="UriString"></param>
     ''' <returns></returns>
     Public Function DecodeOtpAuth(UriString As String) As otpParam
-        Dim g As Uri
+        Dim OtpUri As Uri
         Try
-            g = New Uri(UriString)
+            OtpUri = New Uri(UriString)
         Catch Ex As Exception
             ' Any parse failure is reported as IgnoreCodeException without the original exception.
             Throw New IgnoreCodeException("URIを展開できませんでした.")
         End Try
-        If g.Host.ToLower = "totp" Then
+        If OtpUri.Host.ToLower = "totp" Then
             '暗号手段:type
-            Dim r As New otpParam(g.LocalPath.Substring(1)) '/から先をLabelとする
-            Dim nvc As Specialized.NameValueCollection = HttpUtility.ParseQueryString(g.Query)
+            Dim r As New otpParam(OtpUri.LocalPath.Substring(1)) '/から先をLabelとする
+            Dim nvc As Specialized.NameValueCollection = HttpUtility.ParseQueryString(OtpUri.Query)
             If nvc("secret") <> "" Then r.Secret = nvc("secret")
             ' An issuer given in the query replaces the one taken from the label.
             If nvc("issuer") <> "" Then r.Issuer = nvc("issuer")
@@ -278,10 +278,10 @@ Public Module modOTP
             End If
             Return r
 
-        ElseIf g.Host.ToLower = "hotp" Then
+        ElseIf OtpUri.Host.ToLower = "hotp" Then
             Throw New IgnoreCodeException("HOTPは対応していません.")
         Else
-            Throw New IgnoreCodeException("形式が不明です.(" & g.Host & ")")
+            Throw New IgnoreCodeException("形式が不明です.(" & OtpUri.Host & ")")
         End If
     End Function
 

@@ -26,13 +26,13 @@ Module modPelvizaLibMain
         Dim MainKey As String = "NULL"
         Result.Add(MainKey, "")
 
-        For Each ChargeStr As String In CommandLineArgs
-            If ChargeStr <> "" Then
-                If ChargeStr.Substring(0, 1) = "/" Then
-                    MainKey = ChargeStr.Substring(1).ToUpper
+        For Each Argument As String In CommandLineArgs
+            If Argument <> "" Then
+                If Argument.Substring(0, 1) = "/" Then
+                    MainKey = Argument.Substring(1).ToUpper
                     If Not Result.ContainsKey(MainKey) Then Result.Add(MainKey, "")
                 Else
-                    Result(MainKey) &= IIf(Result(MainKey) = "", "", vbTab) & ChargeStr
+                    Result(MainKey) &= IIf(Result(MainKey) = "", "", vbTab) & Argument
                     MainKey = "NULL"
                 End If
             Else

@@ -103,9 +103,9 @@ Module modPelvizaMessageBox
             ImgBox.Location = New Point(32, 32)
             MessageBoxDialog.Controls.Add(ImgBox)
             Dim bmp As New Bitmap(ImgBox.Width, ImgBox.Height)
-            Dim image As Graphics = Graphics.FromImage(bmp)
-            image.DrawIcon(icon, 0, 0)
-            image.Dispose()
+            Dim IconGraphics As Graphics = Graphics.FromImage(bmp)
+            IconGraphics.DrawIcon(icon, 0, 0)
+            IconGraphics.Dispose()
             ImgBox.Image = bmp
             AddHandler MessageBoxDialog.Disposed, Sub() bmp.Dispose()
             ctrlLeft = ImgBox.Left + ImgBox.Width + 12

@@ -19,7 +19,7 @@ Public Class OTPTests
         target.TimeOffset = offset
         Dim result As otpResult = GetOTPCode(target, time)
         Assert.Equal(code, result.OTP)
-        Assert.Equal(left, result.LastTime)
+        Assert.Equal(left, result.RemainingSeconds)
     End Sub
 
 End Class
