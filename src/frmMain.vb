@@ -48,13 +48,13 @@ Public Class frmMain
         ' as plain integers.
         Dim vksModifiers As kbhModifiers = 0
         If (Control.ModifierKeys And Keys.Shift) = Keys.Shift Then
-            vksModifiers = vksModifiers + kbhModifiers.appShift
+            vksModifiers = vksModifiers + kbhModifiers.Shift
         End If
         If (Control.ModifierKeys And Keys.Control) = Keys.Control Then
-            vksModifiers = vksModifiers + kbhModifiers.appControl
+            vksModifiers = vksModifiers + kbhModifiers.Control
         End If
         If (Control.ModifierKeys And Keys.Alt) = Keys.Alt Then
-            vksModifiers = vksModifiers + kbhModifiers.appAlt
+            vksModifiers = vksModifiers + kbhModifiers.Alt
         End If
 
         Dim Key As Keys = CType(e.vkCode, Keys)

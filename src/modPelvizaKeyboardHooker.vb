@@ -5,17 +5,10 @@ Module modPelvizaKeyboardHooker
     Private Const WM_SYSKEYDOWN As Integer = &H104
 
     ' -- 共通列挙型宣言 --
-    ''' <summary>
-    ''' The app* members hold the same values as Shift, Control and Alt, so a combination built
-    ''' from either set compares equal as a plain integer.
-    ''' </summary>
     Public Enum kbhModifiers
         Shift = Keys.Shift
         Control = Keys.Control
         Alt = Keys.Alt
-        appShift = Shift
-        appControl = Control
-        appAlt = Alt
     End Enum
 
     Public Class KeyBoardHookerEventArgs

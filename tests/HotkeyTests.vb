@@ -55,8 +55,7 @@ Public Class HotkeyTests
     <Fact>
     Public Sub HookerRules()
         Assert.Equal("F5", BuildKeyName(Keys.F5, 0))
-        Assert.Equal("Ctrl + Shift + Alt + A", BuildKeyName(Keys.A, kbhModifiers.appAlt Or kbhModifiers.appShift Or kbhModifiers.appControl))
-        Assert.Equal({kbhModifiers.Shift, kbhModifiers.Control, kbhModifiers.Alt}, {kbhModifiers.appShift, kbhModifiers.appControl, kbhModifiers.appAlt})
+        Assert.Equal("Ctrl + Shift + Alt + A", BuildKeyName(Keys.A, kbhModifiers.Alt Or kbhModifiers.Shift Or kbhModifiers.Control))
 
         Dim hooker As New clsPelvizaKeyboardHooker()
         hooker.StartHook()
