@@ -220,7 +220,7 @@ Public Class frmMain
             cmsiOTPSelect.DropDownItems.Add(cmsi)
 
             ' A ShortcutKey of 0 means the account has no hotkey.
-            If CInt(OTP.ShortcutKey) > 0 Then
+            If OTP.ShortcutKey > 0 Then
                 Dim CheckKey As CheckKeys = New CheckKeys()
                 CheckKey.Index = OTPIndex
                 CheckKey.KeyCodeData = OTP.ShortcutKey

@@ -74,10 +74,9 @@ Public Class frmOTPList
             Dim code As String
             Dim labelText As String
 
-            ' Rnd returns a value from 0 up to but not including 1, so rand is 0 to 9999. The
-            ' "0000" format pads it, so 42 becomes "0042".
-            Dim rand = Int(Rnd() * 10000)
-            code = rand.ToString("0000")
+            ' Rnd returns a value from 0 up to but not including 1, so the number is 0 to 9999.
+            ' The "0000" format pads it, so 42 becomes "0042".
+            code = Int(Rnd() * 10000).ToString("0000")
             labelText = lsvOTPList.Items(index).SubItems(1).Text
             If MsgAdvBox(Me, labelText & "を削除してもよろしいですか?", vbOKCancel Or vbExclamation Or vbDefaultButton2, "削除確認", "") = vbOK Then
                 Dim inputCode As String = ""

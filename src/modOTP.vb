@@ -98,11 +98,10 @@ Public Module modOTP
         ''' </summary>
         ''' <param name="Label">ユーザラベル</param>
         Public Sub New(Label As String)
-            Dim g As Guid = Guid.NewGuid
             ' A Nothing label also compares equal to "", so it gets the default label too.
             If Label = "" Then Label = gDefaultLabel
             Me.SetLabel(Label)
-            ID = g.ToString
+            ID = Guid.NewGuid.ToString
             Secret = ""
             Period = 30
             Digits = 6
@@ -161,8 +160,7 @@ Public Module modOTP
     ''' <param name="TargetOTP">OTP定義</param>
     ''' <param name="TargetTime">対象日時</param>
     Public Function GetOTPCode(TargetOTP As otpParam, TargetTime As Date) As otpResult
-        Dim t As Long = ToUnixTime(TargetTime)
-        Return GetOTPCode(TargetOTP, t)
+        Return GetOTPCode(TargetOTP, ToUnixTime(TargetTime))
     End Function
 
     ''' <summary>

@@ -109,8 +109,7 @@ Module modPelvizaLibMain
             For i As Integer = 1 To Length
                 rng.GetBytes(buf)
                 Dim n As Integer = CInt(BitConverter.ToUInt32(buf, 0) Mod CUInt(CandidateSource.Length))
-                Dim rchar As Char = CandidateSource.Chars(n)
-                sb.Append(rchar)
+                sb.Append(CandidateSource.Chars(n))
             Next
         End Using
         Return sb.ToString

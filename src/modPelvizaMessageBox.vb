@@ -205,7 +205,7 @@ Module modPelvizaMessageBox
         bp.Location = New Point(0, ButtonTop)
 
         'ダイアログ表示
-        Dim dr = MessageBoxDialog.ShowDialog(DirectCast(OwnerForm, IWin32Window))
+        Dim dr = MessageBoxDialog.ShowDialog(OwnerForm)
 
         'inputboxのデータを渡して戻す
         InputText = MessageBoxDialog.DialogText

@@ -47,8 +47,7 @@ Module modQR
         ofd.RestoreDirectory = True
         If ofd.ShowDialog(Form.ActiveForm) = DialogResult.OK Then
             Using TestBitmap As Bitmap = System.Drawing.Image.FromFile(ofd.FileName)
-                Dim QrCodeData As String = FindQRProc(TestBitmap, True)
-                Return QrCodeData
+                Return FindQRProc(TestBitmap, True)
             End Using
         Else
             Return ""
