@@ -16,7 +16,7 @@ Public Class frmInputPassword
     Private Sub frmInputPassword_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Closed
         ' A close that set no result, such as one not made through the buttons, reports Cancel, so
         ' callers only see OK or Cancel.
-        If DialogResult = 0 Then
+        If DialogResult = Windows.Forms.DialogResult.None Then
             Me.DialogResult = Windows.Forms.DialogResult.Cancel
         End If
     End Sub

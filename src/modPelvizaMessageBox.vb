@@ -125,7 +125,7 @@ Module modPelvizaMessageBox
 
         'ボタン追加
         Dim ButtonArray As New List(Of String)
-        If (Buttons And &HF) = 0 Then
+        If (Buttons And &HF) = MsgAdvBoxStyle.OkOnly Then
             ButtonArray.Add(mOK)
         ElseIf (Buttons And &HF) = MsgAdvBoxStyle.OkCancel Then
             ButtonArray.Add(mOK)
@@ -148,7 +148,7 @@ Module modPelvizaMessageBox
 
         '規定ボタン
         Dim DefaultButtonIndex As Integer = 1
-        If (Buttons And &HF00) = 0 Then
+        If (Buttons And &HF00) = MsgAdvBoxStyle.DefaultButton1 Then
             DefaultButtonIndex = 1 '1つ目
         ElseIf (Buttons And &HF00) = MsgAdvBoxStyle.DefaultButton2 Then
             DefaultButtonIndex = 2 '2つ目
