@@ -1,4 +1,4 @@
-''' <summary>Jobs 5, 6 and 7: the account list, adding an account and editing one.</summary>
+''' <summary>The account list, adding an account and editing one.</summary>
 Public Class AccountTests
 
     Private Const Uri As String = "otpauth://totp/ACME%20Co:john@example.com?secret=JBSWY3DPEHPK3PXP&issuer=ACME%20Co&algorithm=SHA256&digits=8&period=60"

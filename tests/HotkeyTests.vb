@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>Job 8: hotkeys.</summary>
+''' <summary>Hotkeys.</summary>
 Public Class HotkeyTests
 
     Public Sub New()

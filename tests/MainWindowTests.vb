@@ -1,4 +1,4 @@
-''' <summary>Jobs 3, 4, 10 and 12: codes in the main window, copying, the tray and help.</summary>
+''' <summary>Codes in the main window, copying, the tray and help.</summary>
 Public Class MainWindowTests
 
     Public Sub New()

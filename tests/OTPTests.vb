@@ -1,4 +1,4 @@
-''' <summary>Job 3: codes by RFC 6238.</summary>
+''' <summary>Codes by RFC 6238.</summary>
 Public Class OTPTests
 
     Private Const Seed20 As String = "GEZDGNBVGY3TQOJQGEZDGNBVGY3TQOJQ"

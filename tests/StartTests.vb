@@ -1,4 +1,4 @@
-''' <summary>Jobs 1, 2, 9, 11 and 13: the settings folder, the password, options and exit.</summary>
+''' <summary>The settings folder, the password, options and exit.</summary>
 Public Class StartTests
 
     Public Sub New()
